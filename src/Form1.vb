@@ -10,6 +10,7 @@ Public Class Form1
     Dim img As Image
     Dim g As Graphics
     Dim addsize As Integer
+    Dim type As Integer
 
     Private Sub B_Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Browse.Click
         On Error Resume Next
