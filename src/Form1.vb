@@ -204,17 +204,17 @@ Public Class Form1
         ' in the program folder.
         Select Case C_SaveType.Text
             Case "bmp"
-                PB_Output.Image.Save(My.Application.Info.DirectoryPath & "\PicAll.bmp", Bmp)
+                PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.bmp"), Bmp)
             Case "jpeg"
-                PB_Output.Image.Save(My.Application.Info.DirectoryPath & "\PicAll.jpg", Jpeg)
+                PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.jpg"), Jpeg)
             Case "jpg"
-                PB_Output.Image.Save(My.Application.Info.DirectoryPath & "\PicAll.jpg", Jpeg)
+                PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.jpg"), Jpeg)
             Case "png"
-                PB_Output.Image.Save(My.Application.Info.DirectoryPath & "\PicAll.png", Png)
+                PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.png"), Png)
             Case "gif"
-                PB_Output.Image.Save(My.Application.Info.DirectoryPath & "\PicAll.gif", Gif)
+                PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.gif"), Gif)
             Case "tiff"
-                PB_Output.Image.Save(My.Application.Info.DirectoryPath & "\PicAll.tiff", Tiff)
+                PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.tiff"), Tiff)
         End Select
         MsgBox("图片合并完毕!!", MsgBoxStyle.OkOnly, "提示")
         GroupBox1.Enabled = True
