@@ -244,13 +244,13 @@ Public Class Form1
         g.DrawString(T_Word.Text, T_Word.Font, New SolidBrush(T_Word.ForeColor), x, y)
         If PicIndex < LB_FilePath.Items.Count - 1 Then
             PicIndex = PicIndex + 1 : PicNum = PicNum + 1
-            PicWidth = PicWidth + (w + Val(T_Space.Text))
+            PicWidth = PicWidth + (w + Val(T_Space.Text) * Val(T_Zoom.Text) / 100)
             If h >= PicMaxHeight Then : PicMaxHeight = h : End If
             PB_Input.Image = Bitmap.FromFile(LB_FilePath.Items.Item(PicIndex))
             ' After T_Ver pictures a row is full: go back to the left edge and move down by the
-            ' row's tallest picture plus the spacing.
+            ' row's tallest picture plus the spacing, both at the zoom.
             If PicNum >= Val(T_Ver.Text) Then
-                PicNum = 0 : PicWidth = 0 : PicHeight = PicHeight + (PicMaxHeight + Val(T_Space.Text)) : PicMaxHeight = 0
+                PicNum = 0 : PicWidth = 0 : PicHeight = PicHeight + (PicMaxHeight + Val(T_Space.Text) * Val(T_Zoom.Text) / 100) : PicMaxHeight = 0
             End If
             PB2.Value = PicIndex / (LB_FilePath.Items.Count - 1) * 100
             PB_Output.Image = CreateImage(PB_Input.Image, PicWidth, PicHeight)

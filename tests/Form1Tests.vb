@@ -119,9 +119,10 @@ Public Class Form1Tests
             Assert.Equal(Imaging.ImageFormat.Png, Merged.RawFormat)
             ' Rows (210+110) and (130) wide, (100+10) and (80+10) high at 100%, halved, plus the 20 px footer strip.
             Assert.Equal(New Size(160, 120), Merged.Size)
+            ' Tiles lie 5 px apart, the spacing halved too.
             Assert.Equal(Color.Red.ToArgb(), Merged.GetPixel(95, 45).ToArgb())
-            Assert.Equal(Color.Lime.ToArgb(), Merged.GetPixel(155, 25).ToArgb())
-            Assert.Equal(Color.Blue.ToArgb(), Merged.GetPixel(55, 95).ToArgb())
+            Assert.Equal(Color.Lime.ToArgb(), Merged.GetPixel(107, 25).ToArgb())
+            Assert.Equal(Color.Blue.ToArgb(), Merged.GetPixel(55, 57).ToArgb())
             Dim Caption = From x In Enumerable.Range(2, 60), y In Enumerable.Range(2, 12) Where Merged.GetPixel(x, y).ToArgb() <> Color.Red.ToArgb()
             Assert.NotEmpty(Caption)
             Dim Footer = From x In Enumerable.Range(0, 160), y In Enumerable.Range(100, 20) Where Merged.GetPixel(x, y).GetBrightness() > 0.5
