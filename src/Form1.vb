@@ -11,6 +11,7 @@ Public Class Form1
     Dim g As Graphics
     Dim addsize As Integer
     Dim type As Integer
+    Dim LoadFailed As Boolean
 
     Private Sub B_Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Browse.Click
         On Error Resume Next
@@ -61,9 +62,6 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' MakeStart updates controls from a worker thread; this turns off the cross-thread check
-        ' that would otherwise stop it.
-        Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
         LoadSetting()
     End Sub
 
@@ -196,10 +194,12 @@ Public Class Form1
     ''' </summary>
     Private Sub MakeStart()
         On Error Resume Next
+        LoadFailed = False
         CalculateSize()
         PicIndex = 0 : PicNum = 0 : PicHeight = 0 : PicWidth = 0 : PicMaxWidth = 0 : PicMaxHeight = 0
-        PB_Input.Image = Bitmap.FromFile(LB_FilePath.Items.Item(PicIndex))
-        PB_Output.Image = CreateImage(PB_Input.Image, PicWidth, PicHeight)
+        Me.Invoke(New MethodInvoker(AddressOf LoadInput))
+        CreateImage(PB_Input.Image, PicWidth, PicHeight)
+        Me.Invoke(New MethodInvoker(AddressOf ShowOutput))
         ' jpg and jpeg both write PicAll.jpg. Each run replaces the earlier file of the same name
         ' in the program folder.
         Select Case C_SaveType.Text
@@ -216,12 +216,18 @@ Public Class Form1
             Case "tiff"
                 PB_Output.Image.Save(IO.Path.Combine(My.Application.Info.DirectoryPath, "PicAll.tiff"), Tiff)
         End Select
-        MsgBox("图片合并完毕!!", MsgBoxStyle.OkOnly, "提示")
-        GroupBox1.Enabled = True
-        GroupBox3.Enabled = True
-        GroupBox4.Enabled = True
-        PB1.Value = 0
-        PB2.Value = 0
+        If Err.Number <> 0 Or LoadFailed Then
+            Me.Invoke(Sub() MsgBox("图片合并失败!!", MsgBoxStyle.OkOnly, "提示"))
+        Else
+            Me.Invoke(Sub() MsgBox("图片合并完毕!!", MsgBoxStyle.OkOnly, "提示"))
+        End If
+        Me.Invoke(Sub()
+                      GroupBox1.Enabled = True
+                      GroupBox3.Enabled = True
+                      GroupBox4.Enabled = True
+                      PB1.Value = 0
+                      PB2.Value = 0
+                  End Sub)
         ' The worker thread ends itself here, after re-enabling the groups that B_Make_Click
         ' disabled.
         t.Abort()
@@ -246,14 +252,15 @@ Public Class Form1
             PicIndex = PicIndex + 1 : PicNum = PicNum + 1
             PicWidth = PicWidth + (w + Val(T_Space.Text) * Val(T_Zoom.Text) / 100)
             If h >= PicMaxHeight Then : PicMaxHeight = h : End If
-            PB_Input.Image = Bitmap.FromFile(LB_FilePath.Items.Item(PicIndex))
+            Me.Invoke(New MethodInvoker(AddressOf LoadInput))
             ' After T_Ver pictures a row is full: go back to the left edge and move down by the
             ' row's tallest picture plus the spacing, both at the zoom.
             If PicNum >= Val(T_Ver.Text) Then
                 PicNum = 0 : PicWidth = 0 : PicHeight = PicHeight + (PicMaxHeight + Val(T_Space.Text) * Val(T_Zoom.Text) / 100) : PicMaxHeight = 0
             End If
-            PB2.Value = PicIndex / (LB_FilePath.Items.Count - 1) * 100
-            PB_Output.Image = CreateImage(PB_Input.Image, PicWidth, PicHeight)
+            Me.Invoke(New Action(Of ProgressBar)(AddressOf ShowProgress), PB2)
+            CreateImage(PB_Input.Image, PicWidth, PicHeight)
+            Me.Invoke(New MethodInvoker(AddressOf ShowOutput))
         End If
         If type <> 1 Then
             g.DrawString("批量图片合并器 完美版 By QQ:100000000", T_Ver.Font, Brushes.White, img.Width - 230, img.Height - 15)
@@ -270,14 +277,14 @@ Public Class Form1
         On Error Resume Next : PicNum = 0 : PicHeight = 0 : PicWidth = 0 : PicMaxWidth = 0 : PicMaxHeight = 0
         For PicIndex = 0 To LB_FilePath.Items.Count - 1
             PicNum = PicNum + 1
-            PB_Input.Image = Bitmap.FromFile(LB_FilePath.Items.Item(PicIndex))
+            Me.Invoke(New MethodInvoker(AddressOf LoadInput))
             PicWidth = PicWidth + (PB_Input.Image.Width + Val(T_Space.Text))
             If PicMaxHeight < PB_Input.Image.Height Then : PicMaxHeight = PB_Input.Image.Height : End If
             If PicMaxWidth < PicWidth Then : PicMaxWidth = PicWidth : End If
             If PicNum >= Val(T_Ver.Text) Then
                 PicHeight = PicHeight + (PicMaxHeight + Val(T_Space.Text)) : PicNum = 0 : PicWidth = 0 : PicMaxHeight = 0
             End If
-            PB1.Value = PicIndex / (LB_FilePath.Items.Count - 1) * 100
+            Me.Invoke(New Action(Of ProgressBar)(AddressOf ShowProgress), PB1)
         Next
         ' PicNum is 0 when the last row was full, so only the spacing is added then.
         If PicNum < Val(T_Ver.Text) Then
@@ -285,6 +292,33 @@ Public Class Form1
         End If
         ' addsize adds a strip at the bottom for the footer text drawn in CreateImage.
         img = New Bitmap(PicMaxWidth * Val(T_Zoom.Text) / 100, PicHeight * Val(T_Zoom.Text) / 100 + addsize, Imaging.PixelFormat.Format24bppRgb)
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread: shows list entry PicIndex in PB_Input and disposes the picture it
+    ''' replaces. A file that cannot be loaded leaves PB_Input empty and sets LoadFailed.
+    ''' </summary>
+    Private Sub LoadInput()
+        On Error Resume Next
+        Dim old As Image = PB_Input.Image
+        PB_Input.Image = Nothing
+        If old IsNot Nothing Then old.Dispose()
+        PB_Input.Image = Bitmap.FromFile(LB_FilePath.Items.Item(PicIndex))
+        If Err.Number <> 0 Then LoadFailed = True
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread: Bar shows how far PicIndex is through the list.
+    ''' </summary>
+    Private Sub ShowProgress(ByVal Bar As ProgressBar)
+        Bar.Value = PicIndex / (LB_FilePath.Items.Count - 1) * 100
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread: PB_Output shows the canvas in img.
+    ''' </summary>
+    Private Sub ShowOutput()
+        PB_Output.Image = img
     End Sub
 
     Private Sub B_Word_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Word_Font.Click

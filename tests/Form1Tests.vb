@@ -100,13 +100,9 @@ Public Class Form1Tests
         Assert.Equal(Color.Red.ToArgb(), Main.T_Word.ForeColor.ToArgb())
     End Sub
 
-    <Fact>
-    Public Sub Merge_DrawsGridWithCaptionsAndFooterAndSavesInProgramFolder()
-        Dim Saved = IO.Path.Combine(ProgramFolder, "PicAll.png")
-        IO.File.Delete(Saved)
-        Main.T_FilePath.Text = Folder
-        Main.LB_FilePath.Items.AddRange({Picture("a.png", 200, 100, Color.Red), Picture("b.png", 100, 60, Color.Lime), Picture("c.png", 120, 80, Color.Blue)})
-        Main.T_Ver.Text = "2" : Main.T_Zoom.Text = "50" : Main.C_SaveType.Text = "png"
+    ''' <summary>Clicks 开始 with the cross-thread check on, and waits until the groups are enabled again.</summary>
+    Private Function Merge() As Dialog
+        Control.CheckForIllegalCrossThreadCalls = True
         Dim Answer As New Dialog
         Main.B_Make.PerformClick()
         Dim Started = Now
@@ -114,7 +110,20 @@ Public Class Form1Tests
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
-        Assert.Contains("图片合并完毕!!", Answer.Text)
+        Return Answer
+    End Function
+
+    <Fact>
+    Public Sub Merge_DrawsGridWithCaptionsAndFooterAndSavesInProgramFolder()
+        Dim Saved = IO.Path.Combine(ProgramFolder, "PicAll.png")
+        IO.File.Delete(Saved)
+        Main.T_FilePath.Text = Folder
+        Main.LB_FilePath.Items.AddRange({Picture("a.png", 200, 100, Color.Red), Picture("b.png", 100, 60, Color.Lime), Picture("c.png", 120, 80, Color.Blue)})
+        Main.T_Ver.Text = "2" : Main.T_Zoom.Text = "50" : Main.C_SaveType.Text = "png"
+        Dim Earlier As New Bitmap(1, 1)
+        Main.PB_Input.Image = Earlier
+        Assert.Contains("图片合并完毕!!", Merge().Text)
+        Assert.Throws(Of ArgumentException)(Function() Earlier.Width)
         Using Merged As New Bitmap(New IO.MemoryStream(IO.File.ReadAllBytes(Saved)))
             Assert.Equal(Imaging.ImageFormat.Png, Merged.RawFormat)
             ' Rows (210+110) and (130) wide, (100+10) and (80+10) high at 100%, halved, plus the 20 px footer strip.
@@ -128,6 +137,14 @@ Public Class Form1Tests
             Dim Footer = From x In Enumerable.Range(0, 160), y In Enumerable.Range(100, 20) Where Merged.GetPixel(x, y).GetBrightness() > 0.5
             Assert.NotEmpty(Footer)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Merge_WithUnreadablePicture_ShowsFailure()
+        Main.T_FilePath.Text = Folder
+        Main.LB_FilePath.Items.AddRange({Picture("a.png", 20, 10, Color.Red), IO.Path.Combine(Folder, "b.png")})
+        IO.File.WriteAllText(Main.LB_FilePath.Items(1), "not a picture")
+        Assert.Contains("图片合并失败!!", Merge().Text)
     End Sub
 
     <Fact>
