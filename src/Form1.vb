@@ -244,10 +244,13 @@ Public Class Form1
         ' px.
         w = ima.Size.Width * Val(T_Zoom.Text) / 100
         h = ima.Size.Height * Val(T_Zoom.Text) / 100
+        If g IsNot Nothing Then g.Dispose()
         g = Graphics.FromImage(img)
         g.DrawImage(ima, x, y, w, h)
         ' The caption is stamped at each tile's top-left corner.
-        g.DrawString(T_Word.Text, T_Word.Font, New SolidBrush(T_Word.ForeColor), x, y)
+        Dim brush As New SolidBrush(T_Word.ForeColor)
+        g.DrawString(T_Word.Text, T_Word.Font, brush, x, y)
+        brush.Dispose()
         If PicIndex < LB_FilePath.Items.Count - 1 Then
             PicIndex = PicIndex + 1 : PicNum = PicNum + 1
             PicWidth = PicWidth + (w + Val(T_Space.Text) * Val(T_Zoom.Text) / 100)
