@@ -152,9 +152,7 @@ Public Class Form1Tests
         Dim Saved = IO.Path.Combine(ProgramFolder, "PicAll.jpg")
         IO.File.Delete(Saved)
         Main.T_FilePath.Text = Folder
-        Dim Answer As New Dialog
-        Main.B_Make.PerformClick()
-        Assert.Contains("文件列表为空", Answer.Text)
+        Assert.Contains("文件列表为空", Merge().Text)
         Assert.True(Main.GroupBox1.Enabled)
         Assert.False(IO.File.Exists(Saved))
     End Sub
