@@ -21,32 +21,32 @@ Public Class Form1
         If T_FilePath.Text = "" Then
             Exit Sub
         End If
-        GetTxt(T_FilePath.Text)
+        GetFiles(T_FilePath.Text)
     End Sub
 
     ''' <summary>
     ''' Adds files whose text after the last dot matches the chosen type, then recurses into every
     ''' subfolder. It only adds, so callers clear the list first.
     ''' </summary>
-    Private Sub GetTxt(ByRef Path As String)
+    Private Sub GetFiles(ByRef Path As String)
         On Error Resume Next
         Dim tmp() As String
         Dim fs As Scripting.FileSystemObject
         fs = New Scripting.FileSystemObject
         Dim f As Scripting.Folder
         f = fs.GetFolder(Path)
-        Dim fcl As Scripting.File
-        Dim FileItem As Scripting.Folder
-        For Each fcl In f.Files
+        Dim FileItem As Scripting.File
+        Dim SubFolder As Scripting.Folder
+        For Each FileItem In f.Files
             ' Setting Name on a Scripting.File renames the file on disk.
-            fcl.Name = LCase(fcl.Name)
-            tmp = Split(fcl.Name, ".")
+            FileItem.Name = LCase(FileItem.Name)
+            tmp = Split(FileItem.Name, ".")
             If LCase(tmp(UBound(tmp))) = C_ReadType.Text Then
-                LB_FilePath.Items.Add(fcl.Path)
+                LB_FilePath.Items.Add(FileItem.Path)
             End If
         Next
-        For Each FileItem In f.SubFolders
-            GetTxt(FileItem.Path)
+        For Each SubFolder In f.SubFolders
+            GetFiles(SubFolder.Path)
         Next
     End Sub
 

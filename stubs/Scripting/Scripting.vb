@@ -1,5 +1,5 @@
 ' Stand-in for the Windows Scripting Runtime (the COM library scrrun.dll), which is not to be had
-' under Mono: only the members that Form1.GetTxt calls, working on the real folder through System.IO.
+' under Mono: only the members that Form1.GetFiles calls, working on the real folder through System.IO.
 
 Public Class FileSystemObject
     Public Function GetFolder(ByVal FolderPath As String) As Folder
