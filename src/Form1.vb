@@ -143,7 +143,7 @@ Public Class Form1
     ''' 0 for non-numeric text, so a blank column count or zoom fails, while a spacing of 0 is
     ''' allowed.
     ''' </summary>
-    Private Function CheakSetting()
+    Private Function CheckSetting()
         On Error Resume Next
         If C_ReadType.Text = "" Then
             MsgBox("请选择【文件后缀过滤】", MsgBoxStyle.OkOnly, "提示")
@@ -177,7 +177,7 @@ Public Class Form1
     End Function
 
     Private Sub B_Make_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Make.Click
-        If CheakSetting() <> 0 Then
+        If CheckSetting() <> 0 Then
             Exit Sub
         End If
         t = New Thread(AddressOf MakeStart)
