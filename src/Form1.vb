@@ -324,7 +324,7 @@ Public Class Form1
         PB_Output.Image = img
     End Sub
 
-    Private Sub B_Word_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Word_Font.Click
+    Private Sub B_Word_Font_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B_Word_Font.Click
         On Error Resume Next
         FD1.ShowDialog()
         T_Word.Font = FD1.Font
